@@ -365,14 +365,25 @@ Public Class ClassPremissionScriptSMO
     End Function
 
     'Object Permissions
-    Public Sub ScriptPermissions(ByVal oServer As Microsoft.SqlServer.Management.Smo.Server)
+    ''' <summary>
+    ''' Scripts the login's part of Database, or of every database for "&lt;ALL&gt;", raises each part
+    ''' through eStatus and returns them joined.
+    ''' </summary>
+    Public Function ScriptPermissions(ByVal oServer As Microsoft.SqlServer.Management.Smo.Server) As String
         Dim strScript As String = ""
+        Dim strParts As String = ""
+        Dim sChosen As String = sDatabase
 
         Dim scpHead As String
 
         ' strScript is reassigned for each database, so each eStatus event carries one database's
         ' script under a fresh header.
         For Each db As Microsoft.SqlServer.Management.Smo.Database In oServer.Databases
+            If sChosen <> "<ALL>" And StrComp(db.Name, sChosen, CompareMethod.Text) <> 0 Then Continue For
+            ' A non-system database in which the login has no user gives nothing.
+            If Not db.IsSystemObject And db.Users(sDBUser) Is Nothing Then Continue For
+            ' The USE lines name sDatabase, so it names the database being scripted until the end.
+            sDatabase = db.Name
             strScript = UseDatabase()
             ' System databases yield only the USE block.
             If Not (db.IsSystemObject) Then
@@ -390,9 +401,22 @@ Public Class ClassPremissionScriptSMO
             scpHead = "/*********** Permissions Script for " + sServer + " Login " + sLogin + " Generated " + sDate + " ***************/" + vbCrLf
 
             RaiseEvent eStatus(scpHead + strScript)
+            strParts = strParts + scpHead + strScript
         Next
-    End Sub
-    Public Sub GeneratePermissions(ByVal olanguage As Byte, ByVal sSchemaFile As String)
+        sDatabase = sChosen
+        Return strParts
+    End Function
+    ''' <summary>
+    ''' The script of Login over Database: what GeneratePermissions returns.
+    ''' </summary>
+    Public Function GenerateScript() As String
+        Return GeneratePermissions(0, "")
+    End Function
+    ''' <summary>
+    ''' Connects, then scripts the login, its server roles and its database parts; Login "&lt;ALL&gt;"
+    ''' scripts each login that the form lists for Database. Returns "" on a failure.
+    ''' </summary>
+    Public Function GeneratePermissions(ByVal olanguage As Byte, ByVal sSchemaFile As String) As String
 
         Dim i, J As Integer
         Dim strScript As String = ""
@@ -402,6 +426,7 @@ Public Class ClassPremissionScriptSMO
         Dim ofs As Object
 
         strScript = strScript + vbCrLf
+        sDate = CStr(Now)
         Dim oServer As Microsoft.SqlServer.Management.Smo.Server
         Try
             oformStatus = New FormStatus
@@ -426,8 +451,8 @@ Public Class ClassPremissionScriptSMO
             Dim smoserver As Microsoft.SqlServer.Management.Common.ServerConnection
 
             ' Connection strings are tried in row order, SQLNCLI then SQLOLEDB. An exception on
-            ' Open just moves on to the next row, and the first connection that opens ends the
-            ' loop.
+            ' making or opening a connection just moves on to the next row, and the first
+            ' connection that opens ends the loop.
             For i = 0 To oAppConnection.Rows.Count - 1
 
                 oRow = oAppConnection.Rows(i)
@@ -435,9 +460,9 @@ Public Class ClassPremissionScriptSMO
                 ' SQLAuthentication hold.
                 Dim connectionString As String = String.Format("Data Source={0};" + "Initial Catalog={1};" + "Integrated Security={2};" + "Provider={3}", sServer, sDatabase, "SSPI", oRow.Item(0))
 
-                Dim oconnection As New System.Data.SqlClient.SqlConnection(connectionString)
                 ' Try to Open the Connection
                 Try
+                    Dim oconnection As New System.Data.SqlClient.SqlConnection(connectionString)
                     oconnection.Open()
                     Exit For
                 Catch ex As Exception
@@ -455,21 +480,43 @@ Public Class ClassPremissionScriptSMO
 
             oServer = New Microsoft.SqlServer.Management.Smo.Server(smoserver)
 
-            'Get Login Permissions
-            sDBLogin = sLogin
-            strScript = strScript + ScriptLogins(oServer)
-            strScript = strScript + ScriptServerRoles(oServer)
-            ' The database user is looked up under the same name as the login.
-            sDBUser = sLogin
+            Dim cLogins As New Collection
+            Dim sChosen As String = sLogin
+            If sLogin = "<ALL>" Then
+                For Each ologin As Microsoft.SqlServer.Management.Smo.Login In oServer.Logins
+                    If sDatabase = "<ALL>" Then
+                        cLogins.Add(ologin.Name)
+                    Else
+                        For Each ouser As Microsoft.SqlServer.Management.Smo.User In oServer.Databases(sDatabase).Users
+                            If ouser.IsSystemObject = False And ouser.Login = ologin.Name Then cLogins.Add(ologin.Name)
+                        Next
+                    End If
+                Next
+            Else
+                cLogins.Add(sLogin)
+            End If
+
+            For Each sLogin In cLogins
+                'Get Login Permissions
+                sDBLogin = sLogin
+                strScript = strScript + ScriptLogins(oServer)
+                strScript = strScript + ScriptServerRoles(oServer)
+                ' The database user is looked up under the same name as the login.
+                sDBUser = sLogin
+                strScript = strScript + ScriptPermissions(oServer)
+            Next
+            sLogin = sChosen
 
             ' The status form exists only for the duration of this call.
             oformStatus.Close()
             oformStatus = Nothing
+            Return strScript
 
         Catch ex As Exception
             ' Any failure in connecting or scripting ends up here and is shown with the full
             ' exception text.
             MessageBox.Show("Error " & ex.ToString)
+            Return ""
         End Try
-    End Sub
+    End Function
 End Class
