@@ -40,7 +40,7 @@ Public Class MainFormTests
     End Sub
 
     <Theory>
-    <InlineData("<Enter SQL Server>", "alice", "alice-pw", "Please enter a SQL Server name")>
+    <InlineData("NOSUCHSERVER", "alice", "alice-pw", "Failed to connect to server NOSUCHSERVER.")>
     <InlineData("TESTSQL", " ", "alice-pw", "Username can not be empty for SQL Server Authentication")>
     <InlineData("TESTSQL", "alice", "wrong", "Login failed for user 'alice'.")>
     Public Sub ConnectFailureEndsInTheFormsMessageWithNoDatabases(ByVal sServer As String, ByVal sUser As String, ByVal sPassword As String, ByVal sMessage As String)
@@ -51,7 +51,7 @@ Public Class MainFormTests
             oForm.txtPassword.Text = sPassword
             Dim messages As List(Of String) = AnswerDialogs(Sub() oForm.ButtonSelectServer.PerformClick())
             Assert.StartsWith(sMessage, Assert.Single(messages))
-            Assert.DoesNotContain("Sales", oForm.ComboBoxDatabase.Items.Cast(Of String))
+            Assert.Empty(oForm.ComboBoxDatabase.Items)
         End Using
     End Sub
 
