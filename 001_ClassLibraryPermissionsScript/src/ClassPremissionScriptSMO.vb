@@ -470,9 +470,10 @@ Public Class ClassPremissionScriptSMO
 
             Next
 
-            ' If either value is Nothing or empty, the server-only constructor is used. Only when
-            ' both are set are the SQL credentials passed. SQLAuthentication is not consulted.
-            If (sUsername = Nothing) Or (sPassword = Nothing) Then
+            ' Without SQLAuthentication, or if either value is Nothing or empty, the server-only
+            ' constructor is used. Only with SQLAuthentication and both set are the SQL credentials
+            ' passed.
+            If (Not bSQLAuthentication) Or (sUsername = Nothing) Or (sPassword = Nothing) Then
                 smoserver = New Microsoft.SqlServer.Management.Common.ServerConnection(sServer)
             ElseIf (sUsername <> Nothing) And (sPassword <> Nothing) Then
                 smoserver = New Microsoft.SqlServer.Management.Common.ServerConnection(sServer, sUsername, sPassword)
@@ -516,6 +517,8 @@ Public Class ClassPremissionScriptSMO
             ' Any failure in connecting or scripting ends up here and is shown with the full
             ' exception text.
             MessageBox.Show("Error " & ex.ToString)
+            If Not oformStatus Is Nothing Then oformStatus.Close()
+            oformStatus = Nothing
             Return ""
         End Try
     End Function

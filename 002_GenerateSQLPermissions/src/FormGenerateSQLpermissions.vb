@@ -332,9 +332,10 @@ Public Class FormGenerateSQLpermissions
                 SaveFileDialog.FileName = "SQLPermission.sql"
                 Dim dr As DialogResult = SaveFileDialog.ShowDialog
 
-                ' Exit Sub skips the reset at the end of the method, so the button is re-enabled
-                ' here.
+                ' Exit Sub skips the reset at the end of the method, so the circle and button are
+                ' reset here.
                 If dr = DialogResult.Cancel Then
+                    LoadingCircleGenerate.Active = False
                     ButtonGenerate.Enabled = True
                     Exit Sub
                 End If

@@ -98,6 +98,9 @@ Public Class MainFormTests
             oForm.ListViewLogin.Items(0).Selected = False
             oForm.ListViewLogin.Items(1).Selected = True
             oForm.CheckBoxNotepad.Checked = False
+            ' Windows Authentication is chosen: a refused SQL login left in the disabled boxes is not used.
+            oForm.txtUsername.Text = "alice"
+            oForm.txtPassword.Text = "wrong"
             Dim sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString & ".sql")
             Dim messages As List(Of String) = AnswerDialogs(Sub() oForm.ButtonGenerate.PerformClick(),
                 Sub(oDialog)
