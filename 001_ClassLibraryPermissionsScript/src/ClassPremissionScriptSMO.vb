@@ -150,7 +150,9 @@ Public Class ClassPremissionScriptSMO
     Private Function UseDatabase() As String
         Dim strScript As String = ""
         Application.DoEvents()
-        oformStatus.lbStatus.Text = "Use Database [" + sDatabase + "]"
+        ' The status form exists only during GeneratePermissions; ScriptPermissions called on its
+        ' own shows no status.
+        If Not oformStatus Is Nothing Then oformStatus.lbStatus.Text = "Use Database [" + sDatabase + "]"
         strScript = strScript + vbCrLf
         strScript = strScript + "USE [" + sDatabase + "]" + vbCrLf
         strScript = strScript + "GO" + vbCrLf
@@ -161,7 +163,7 @@ Public Class ClassPremissionScriptSMO
     Private Function GrantDatabaseAccess(ByVal oDatabase As Microsoft.SqlServer.Management.Smo.Database) As String
         Dim strScript As String = ""
         Application.DoEvents()
-        oformStatus.lbStatus.Text = "Grant dB Access for [" + sDatabase + "]"
+        If Not oformStatus Is Nothing Then oformStatus.lbStatus.Text = "Grant dB Access for [" + sDatabase + "]"
         strScript = strScript + vbCrLf
         strScript = strScript + "--Grant Database Access " + vbCrLf
         strScript = strScript + vbCrLf
@@ -194,7 +196,7 @@ Public Class ClassPremissionScriptSMO
 
         Dim strScript As String = ""
         Application.DoEvents()
-        oformStatus.lbStatus.Text = "Script perms for " & sDBUser & " in [" & sDatabase & "]"
+        If Not oformStatus Is Nothing Then oformStatus.lbStatus.Text = "Script perms for " & sDBUser & " in [" & sDatabase & "]"
         strScript = "" & vbCrLf & ""
         strScript = strScript + vbCrLf
         strScript = strScript + "--Scripting Object and Statement Permissions" + vbCrLf
@@ -271,7 +273,7 @@ Public Class ClassPremissionScriptSMO
         Dim c As New Collection
         Dim db, db2, db3 As String
 
-        oformStatus.lbStatus.Text = "Script dB roles in [" + sDatabase + "]"
+        If Not oformStatus Is Nothing Then oformStatus.lbStatus.Text = "Script dB roles in [" + sDatabase + "]"
         For Each dbr In oDatabase.Roles
             If Err.Number <> 0 Then
                 ErrStr = ErrStr + "Database: " & oDatabase.Name.ToString & " : " & Err.Description & vbCrLf
@@ -375,6 +377,9 @@ Public Class ClassPremissionScriptSMO
         Dim sChosen As String = sDatabase
 
         Dim scpHead As String
+        ' The database user is looked up under the same name as the login, also when this is
+        ' called on its own.
+        sDBUser = sLogin
 
         ' strScript is reassigned for each database, so each eStatus event carries one database's
         ' script under a fresh header.
@@ -464,6 +469,8 @@ Public Class ClassPremissionScriptSMO
                 Try
                     Dim oconnection As New System.Data.SqlClient.SqlConnection(connectionString)
                     oconnection.Open()
+                    ' Nothing else uses this connection, so it is closed again.
+                    oconnection.Close()
                     Exit For
                 Catch ex As Exception
                 End Try

@@ -51,6 +51,14 @@ Public Class GenerateScriptTests
         Assert.All(raised, Sub(sPart) Assert.Contains(sPart, sScript))
     End Sub
 
+    <Fact>
+    Public Sub ScriptPermissionsCalledOnItsOwnScriptsTheLoginsDatabaseParts()
+        UseTestCatalog()
+        Dim oScript As New ClassLibraryPermissionsScript.ClassPremissionScriptSMO With {.Server = "TESTSQL", .Database = "<ALL>", .Login = "alice"}
+        AssertInOrder(oScript.ScriptPermissions(New Microsoft.SqlServer.Management.Smo.Server("TESTSQL")),
+            "USE [master]", "USE [Sales]", "CREATE USER [alice]", "exec sp_addrolemember N'Readers', N'alice'")
+    End Sub
+
     <Theory>
     <InlineData("NOSUCHSERVER", "", "", "Failed to connect to server NOSUCHSERVER.")>
     <InlineData("TESTSQL", "alice", "wrong", "Login failed for user 'alice'.")>
