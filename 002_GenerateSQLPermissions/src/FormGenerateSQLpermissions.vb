@@ -104,6 +104,8 @@ Public Class FormGenerateSQLpermissions
             End If
             ListViewLogin.Items.Clear()
             ComboBoxDatabase.Items.Clear()
+            ' The earlier server's connection is closed before the object is dropped.
+            If Not oServer Is Nothing Then oServer.ConnectionContext.Disconnect()
             If Not oServer Is Nothing Then oServer = Nothing
             ' A fresh Server object per attempt, so credentials from an earlier connection do not
             ' carry over.
@@ -183,7 +185,9 @@ Public Class FormGenerateSQLpermissions
                 ' matches is listed. A login can therefore appear once per matching user.
                 For Each oLogin In oServer.Logins
                     oDatabase = oServer.Databases.Item(strDatabase)
-                    If oDatabase.IsAccessible = True Then
+                    ' A database that is not on the server gives Nothing, which leaves
+                    ' DatabaseHasUser False.
+                    If oDatabase Is Nothing OrElse oDatabase.IsAccessible = True Then
                         If Not oDatabase Is Nothing Then
                             DatabaseHasUser = True
                             For Each oUser In oDatabase.Users
@@ -217,8 +221,8 @@ Public Class FormGenerateSQLpermissions
                 ListViewLogin.Items(0).Selected = True
                 ListViewLogin.Refresh()
             Else
-                ' Reached only when "<ALL>" is not chosen and the server has no logins to loop
-                ' over.
+                ' Reached only when "<ALL>" is not chosen and the database is not on the server,
+                ' or the server has no logins to loop over.
                 MsgBox("Please make sure you have enter a valid database for the Server", MsgBoxStyle.Critical, "Melretro SQLpermissions")
             End If
 
@@ -447,19 +451,22 @@ Public Class FormGenerateSQLpermissions
                 xScript = xScript.Replace("CHECK_POLICY=OFF", " CHECK_POLICY=OFF ")
                 Application.DoEvents()
 
-                ' InStr is 1-based. A result of 1 means the script starts with the error text, and
-                ' 0 means the text is absent.
-                If InStr(xScript, "Error occurred: ") = 1 Then
+                ' Each login's script starts with a line break, so the error text of any login is
+                ' looked for anywhere in the script. InStr gives 0 when the text is absent.
+                If InStr(xScript, "Error occurred: ") > 0 Then
                     MsgBox(xScript, MsgBoxStyle.Critical, "Error")
                 Else
                     StatusBarPanel2.Text = "Script Complete"
                     Dim objWriter As IO.StreamWriter
                     ' open file
                     objWriter = System.IO.File.CreateText(strOutputfile)
-                    ' write data
-                    objWriter.WriteLine(xScript)
-                    ' close file
-                    objWriter.Close()
+                    Try
+                        ' write data
+                        objWriter.WriteLine(xScript)
+                    Finally
+                        ' close file, also when writing fails
+                        objWriter.Close()
+                    End Try
 
                     ' open file in Notepad
                     If CheckBoxNotepad.Checked = True Then
@@ -500,8 +507,10 @@ Public Class FormGenerateSQLpermissions
     End Sub
 
     Private Sub TextBoxSQLServer_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxSQLServer.TextChanged
-        ' Any edit replaces oServer with an unconnected object and clears both lists, so logins
-        ' from the previous server cannot be scripted until Connect is pressed again.
+        ' Any edit disconnects oServer, replaces it with an unconnected object and clears both
+        ' lists, so logins from the previous server cannot be scripted until Connect is pressed
+        ' again. oServer is still Nothing when the designer sets the first text.
+        If Not oServer Is Nothing Then oServer.ConnectionContext.Disconnect()
         oServer = New Smo.Server
         ComboBoxDatabase.Text = "<Enter Database>"
         ComboBoxDatabase.Items.Clear()

@@ -60,6 +60,13 @@ Namespace Microsoft.SqlServer.Management.Common
         End Sub
 
         ''' <summary>
+        ''' Closes the connection; the next use connects again.
+        ''' </summary>
+        Public Sub Disconnect()
+            oServerElement = Nothing
+        End Sub
+
+        ''' <summary>
         ''' The server's catalog element, connecting first when the connection isn't open.
         ''' </summary>
         Friend Function Opened() As XElement
