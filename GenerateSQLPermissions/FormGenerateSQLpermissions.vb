@@ -245,7 +245,7 @@ Public Class FormGenerateSQLpermissions
         If Not oServer Is Nothing Then oServer = Nothing
     End Sub
 
-    Private Sub PictureBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBoxLink.Click
+    Private Sub PictureBoxLink_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PictureBoxLink.Click
         System.Diagnostics.Process.Start("IExplore.exe", "http://www.vendor.example")
     End Sub
     Private Sub RBAuthentication1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RBAuthentication1.CheckedChanged
