@@ -263,7 +263,7 @@ Public Class ClassPremissionScriptSMO
 
         ' Param oDatabase
         ' Param oUser
-        ' db, dbr, mbr, s, and db2 act as variables to build SQL statements.
+        ' dbr, mbr, s and sMember act as variables to build SQL statements.
         Dim strScript As String = ""
         Dim mbr As String = ""
         Dim idx, ret, cnt As Integer
@@ -271,7 +271,7 @@ Public Class ClassPremissionScriptSMO
         Dim dbr As Microsoft.SqlServer.Management.Smo.DatabaseRole
         Dim s As System.Collections.Specialized.StringCollection
         Dim c As New Collection
-        Dim db, db2, db3 As String
+        Dim sRoleKey, sMember, sKey As String
 
         If Not oformStatus Is Nothing Then oformStatus.lbStatus.Text = "Script dB roles in [" + sDatabase + "]"
         For Each dbr In oDatabase.Roles
@@ -283,11 +283,11 @@ Public Class ClassPremissionScriptSMO
             If dbr.Name <> "public" Then
                 s = dbr.EnumMembers
                 If s.Count <> 0 Then
-                    db2 = s.Item(0)
+                    sMember = s.Item(0)
                     ' Script the statement to add a database user to a database role.
                     For idx = 0 To s.Count - 1
-                        db2 = s.Item(idx)
-                        If db2 = oUser.Name Then
+                        sMember = s.Item(idx)
+                        If sMember = oUser.Name Then
                             ' mbr is "" before the first matching membership, NEW on the first one
                             ' and OLD on every later one.
                             If mbr = "" Then
@@ -303,11 +303,11 @@ Public Class ClassPremissionScriptSMO
                                 ' count of 1 means this role is seen for the first time in this
                                 ' call, and CREATE ROLE plus its permissions is scripted only
                                 ' once.
-                                db = oDatabase.Name + dbr.Name
-                                c.Add(db)
+                                sRoleKey = oDatabase.Name + dbr.Name
+                                c.Add(sRoleKey)
                                 cnt = 0
-                                For Each db3 In c
-                                    If db3 = oDatabase.Name + dbr.Name Then
+                                For Each sKey In c
+                                    If sKey = oDatabase.Name + dbr.Name Then
                                         cnt = cnt + 1
                                     End If
                                 Next
@@ -353,7 +353,7 @@ Public Class ClassPremissionScriptSMO
                                 strScript = strScript & "GO" & vbCrLf
                                 strScript = strScript & vbCrLf
                             End If
-                            strScript = strScript & "exec sp_addrolemember N'" & dbr.Name & "', N'" & db2 & "'" + vbCrLf
+                            strScript = strScript & "exec sp_addrolemember N'" & dbr.Name & "', N'" & sMember & "'" + vbCrLf
                             strScript = strScript + "GO" + vbCrLf
                             strScript = strScript + vbCrLf
 
