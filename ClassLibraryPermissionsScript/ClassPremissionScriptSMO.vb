@@ -128,7 +128,7 @@ Public Class ClassPremissionScriptSMO
         strScript = strScript + vbCrLf
         For Each r In oServer.Roles
             If Err.Number <> 0 Then
-                ErrStr = ErrStr + "Server: " & oServer.Name.ToString & " : " & Err.Description & vbCrLf
+                ErrStr = ErrStr + "Server: " & oServer.Name & " : " & Err.Description & vbCrLf
                 Err.Clear()
             End If
             m = r.EnumServerRoleMembers
@@ -212,13 +212,13 @@ Public Class ClassPremissionScriptSMO
         ' each through ScriptPermission.
         For Each dbp In oDatabase.EnumDatabasePermissions(sDBUser)
             Application.DoEvents()
-            strScript = strScript + ScriptPermission(dbp.ObjectSchema, dbp.PermissionState.ToString, dbp.PermissionType.ToString, dbp.ObjectClass.ToString, dbp.ObjectName.ToString, dbp.Grantee.ToString)
+            strScript = strScript + ScriptPermission(dbp.ObjectSchema, dbp.PermissionState.ToString, dbp.PermissionType.ToString, dbp.ObjectClass.ToString, dbp.ObjectName, dbp.Grantee)
         Next
         strScript = strScript + vbCrLf
 
         For Each objp In oDatabase.EnumObjectPermissions(sDBUser)
             Application.DoEvents()
-            strScript = strScript + ScriptPermission(objp.ObjectSchema, objp.PermissionState.ToString, objp.PermissionType.ToString, objp.ObjectClass.ToString, objp.ObjectName.ToString, objp.Grantee.ToString)
+            strScript = strScript + ScriptPermission(objp.ObjectSchema, objp.PermissionState.ToString, objp.PermissionType.ToString, objp.ObjectClass.ToString, objp.ObjectName, objp.Grantee)
         Next
 
         Return strScript
@@ -276,7 +276,7 @@ Public Class ClassPremissionScriptSMO
         If Not oformStatus Is Nothing Then oformStatus.lbStatus.Text = "Script dB roles in [" + sDatabase + "]"
         For Each dbr In oDatabase.Roles
             If Err.Number <> 0 Then
-                ErrStr = ErrStr + "Database: " & oDatabase.Name.ToString & " : " & Err.Description & vbCrLf
+                ErrStr = ErrStr + "Database: " & oDatabase.Name & " : " & Err.Description & vbCrLf
                 Err.Clear()
             End If
             ' Every user already belongs to public, so public is never scripted.
@@ -337,7 +337,7 @@ Public Class ClassPremissionScriptSMO
                                     ' These are permissions granted to the role itself, not to the
                                     ' user.
                                     For Each objp In oDatabase.EnumObjectPermissions(dbr.Name)
-                                        strScript = strScript + ScriptPermission(objp.ObjectSchema, objp.PermissionState.ToString, objp.PermissionType.ToString, objp.ObjectClass.ToString, objp.ObjectName.ToString, objp.Grantee.ToString)
+                                        strScript = strScript + ScriptPermission(objp.ObjectSchema, objp.PermissionState.ToString, objp.PermissionType.ToString, objp.ObjectClass.ToString, objp.ObjectName, objp.Grantee)
                                     Next
                                 End If
                             End If

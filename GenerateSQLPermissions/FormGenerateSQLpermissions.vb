@@ -151,7 +151,7 @@ Public Class FormGenerateSQLpermissions
             TextBoxSQLServer.Focus()
             StatusBarPanel2.Text = "Error connection to server"
             ' The stack trace is shown together with the message.
-            ErrMsg = ex.Message & vbCrLf & ex.StackTrace.ToString()
+            ErrMsg = ex.Message & vbCrLf & ex.StackTrace
             MsgBox(ErrMsg, MsgBoxStyle.Critical, "Melretro SQLpermissions")
         Finally
             StatusBarPanel2.Text = ""
@@ -178,7 +178,7 @@ Public Class FormGenerateSQLpermissions
             If strDatabase = "<ALL>" Then
                 DatabaseHasUser = True
                 For Each oLogin In oServer.Logins
-                    ListViewLogin.Items.Add(CStr(oLogin.Name))
+                    ListViewLogin.Items.Add(oLogin.Name)
                 Next
             Else
                 ' For each server login, every non-system user of the chosen database whose Login
@@ -192,8 +192,8 @@ Public Class FormGenerateSQLpermissions
                             DatabaseHasUser = True
                             For Each oUser In oDatabase.Users
                                 If oUser.IsSystemObject = False Then
-                                    If oUser.Login = CStr(oLogin.Name) Then
-                                        ListViewLogin.Items.Add(CStr(oLogin.Name))
+                                    If oUser.Login = oLogin.Name Then
+                                        ListViewLogin.Items.Add(oLogin.Name)
                                     End If
                                 End If
                             Next
@@ -230,7 +230,7 @@ Public Class FormGenerateSQLpermissions
             TextBoxSQLServer.Focus()
             strSBPT2 = "Error during enumerate Users or Logins"
             StatusBarPanel2.Text = strSBPT2
-            ErrMsg = ex.Message & vbCrLf & ex.StackTrace.ToString()
+            ErrMsg = ex.Message & vbCrLf & ex.StackTrace
             MsgBox(ErrMsg, MsgBoxStyle.Critical, "Melretro SQLpermissions")
 
         Finally
@@ -292,7 +292,7 @@ Public Class FormGenerateSQLpermissions
                 TextBoxSQLServer.Text = FormSelectSQLServer.m_SelectedServer
             End If
         Catch ex As Exception
-            ErrMsg = ex.Message & vbCrLf & ex.StackTrace.ToString()
+            ErrMsg = ex.Message & vbCrLf & ex.StackTrace
             MsgBox(ErrMsg, MsgBoxStyle.Critical, "Melretro SQLpermissions")
         End Try
 
@@ -490,7 +490,7 @@ Public Class FormGenerateSQLpermissions
             ButtonGenerate.Enabled = True
             TextBoxSQLServer.Focus()
             StatusBarPanel2.Text = "Error during generate permissions"
-            ErrMsg = ex.Message & vbCrLf & ex.StackTrace.ToString()
+            ErrMsg = ex.Message & vbCrLf & ex.StackTrace
             MsgBox(ErrMsg, MsgBoxStyle.Critical, "Melretro SQLpermissions")
         End Try
         LoadingCircleGenerate.Active = False
