@@ -133,7 +133,6 @@ Public Class ClassPremissionScriptSMO
             End If
             m = r.EnumServerRoleMembers
             If m.Count <> 0 Then
-                s = m.Item(0)
                 For i = 0 To m.Count - 1
                     s = m.Item(i)
                     ret = StrComp(s, sLogin, CompareMethod.Text)
@@ -197,12 +196,10 @@ Public Class ClassPremissionScriptSMO
         Dim strScript As String = ""
         Application.DoEvents()
         If Not oformStatus Is Nothing Then oformStatus.lbStatus.Text = "Script perms for " & sDBUser & " in [" & sDatabase & "]"
-        strScript = "" & vbCrLf & ""
+        strScript = vbCrLf
         strScript = strScript + vbCrLf
         strScript = strScript + "--Scripting Object and Statement Permissions" + vbCrLf
         strScript = strScript + vbCrLf
-        Dim dbu As Microsoft.SqlServer.Management.Smo.User
-        dbu = oDatabase.Users(sDBUser)
         Dim dbp As Microsoft.SqlServer.Management.Smo.DatabasePermissionInfo
         Dim objp As Microsoft.SqlServer.Management.Smo.ObjectPermissionInfo
 
@@ -266,7 +263,7 @@ Public Class ClassPremissionScriptSMO
         ' dbr, mbr, s and sMember act as variables to build SQL statements.
         Dim strScript As String = ""
         Dim mbr As String = ""
-        Dim idx, ret, cnt As Integer
+        Dim idx, cnt As Integer
 
         Dim dbr As Microsoft.SqlServer.Management.Smo.DatabaseRole
         Dim s As System.Collections.Specialized.StringCollection
@@ -283,7 +280,6 @@ Public Class ClassPremissionScriptSMO
             If dbr.Name <> "public" Then
                 s = dbr.EnumMembers
                 If s.Count <> 0 Then
-                    sMember = s.Item(0)
                     ' Script the statement to add a database user to a database role.
                     For idx = 0 To s.Count - 1
                         sMember = s.Item(idx)
@@ -362,7 +358,6 @@ Public Class ClassPremissionScriptSMO
                 End If
             End If
         Next
-        mbr = ""
         Return strScript
     End Function
 
@@ -423,12 +418,8 @@ Public Class ClassPremissionScriptSMO
     ''' </summary>
     Public Function GeneratePermissions(ByVal olanguage As Byte, ByVal sSchemaFile As String) As String
 
-        Dim i, J As Integer
+        Dim i As Integer
         Dim strScript As String = ""
-        Dim strError As String = ""
-
-        Dim ofile As Object
-        Dim ofs As Object
 
         strScript = strScript + vbCrLf
         sDate = CStr(Now)
@@ -452,7 +443,6 @@ Public Class ClassPremissionScriptSMO
             oAppConnection.Rows.Add(oProvider)
 
             Dim oRow As DataRow
-            Dim oTable As DataTable
             Dim smoserver As Microsoft.SqlServer.Management.Common.ServerConnection
 
             ' Connection strings are tried in row order, SQLNCLI then SQLOLEDB. An exception on
